@@ -1,6 +1,8 @@
 Namespace pelrito
 Public Class Form1
 
+    Private Capture1 As Declare_Stuff
+
     Private Sub Form1_Load(sender As Object, e As EventArgs) Handles Me.Load
         ' Major 6 covers Windows Vista through 8.1 and 10 covers Windows 10 and 11; any other
         ' version quits.
@@ -24,6 +26,10 @@ Public Class Form1
         txtTest.Text = System.DateTime.Now.ToString("yyyyMMddHHmmss")
         txtSavePath.Text = ApplicationPath()
     End Sub
+
+    Private Function ApplicationPath() As String
+        Return Application.StartupPath
+    End Function
 
     Private Sub Form1_FormClosing(sender As Object, e As FormClosingEventArgs) Handles Me.FormClosing
         ' Only No cancels; closing this main form ends the application.
