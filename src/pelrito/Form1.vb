@@ -7,7 +7,7 @@ Public Class Form1
         ' Major 6 covers Windows Vista through 8.1 and 10 covers Windows 10 and 11; any other
         ' version quits.
         If System.Environment.OSVersion.Version.Major = 6 OrElse System.Environment.OSVersion.Version.Major = 10 Then
-            ' it is Windows 7 OrElse Windows 10
+            ' it is Windows 7 or Windows 10
         Else
             System.Windows.Forms.MessageBox.Show("Can not OK with your OS." + vbLf + "Only Windows 7 OrElse Windows 8.")
             ' End stops the process at once, so the camera never starts on an unsupported version.
